@@ -44,7 +44,12 @@ Public Class frmAuth
                 ' any other failure.
                 Err.Raise(1234, , "Blank Twitter URL for authentication")
             End If
-            Process.Start(u)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                ' Mono on Linux does not hand a bare URL on to the desktop's browser, so xdg-open is asked directly.
+                Process.Start("xdg-open", u)
+            Else
+                Process.Start(u)
+            End If
         Catch EX As Exception
             MsgBox("An error occurred while trying to open your web browser to display the Twitter website:" & vbCrLf & vbCrLf & EX.Message, MsgBoxStyle.Critical, "Error")
         End Try
