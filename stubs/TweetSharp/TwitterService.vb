@@ -44,7 +44,7 @@ Public Class TwitterService
 
     ''' <summary>
     ''' POSTs to {api}/oauth/{path} with the OAuth parameters (extra ones given as name, value pairs) signed by
-    ''' the consumer secret and tokenSecret in the Authorization header, and returns the form-encoded answer.
+    ''' the consumer secret and tokenSecret in the Authorization header, and returns the decoded fields of the answer.
     ''' An HTTP error status gives an empty answer; no connection at all throws.
     ''' </summary>
     Private Function Post(ByVal path As String, ByVal tokenSecret As String, ByVal ParamArray extra() As String) As NameValueCollection
