@@ -32,7 +32,7 @@ Public Class frmAuth
     Private Sub GetUrlPart2()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetPIN.Click
+    Private Sub btnGetPIN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetPIN.Click
         Dim s As TwitterService
         Dim u As String
         Try
