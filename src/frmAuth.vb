@@ -62,8 +62,6 @@ Public Class frmAuth
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim s As TwitterService
-        Dim mAccessToken As String
-        Dim mAccessSecret As String
 
         If txtPIN.Text = "" Then
             MsgBox("You must obtain a PIN from the Twitter website.", MsgBoxStyle.Exclamation, "No PIN")
@@ -76,20 +74,17 @@ Public Class frmAuth
                 ' Exchange the Request Token for an Access Token.
                 OA = s.GetAccessToken(mTempToken, Me.txtPIN.Text)
 
-                mAccessToken = OA.Token
-                mAccessSecret = OA.TokenSecret
-
                 s.AuthenticateWith(OA.Token, OA.TokenSecret)
 
                 ' Empty credentials are treated as a wrong PIN, and the dialog stays open so the
                 ' user can retry.
-                If mAccessToken = "" Or mAccessSecret = "" Then
+                If OA.Token = "" Or OA.TokenSecret = "" Then
                     MsgBox("The PIN code you have entered does not appear to be correct. Please check it. If necessary, use the 'Get PIN' button to re-open your browser and obtain a new PIN.", MsgBoxStyle.Exclamation, "Invalid PIN")
                 Else
                     ' The passback fields and GotAuth are set only here, so after a cancel or a
                     ' failure they stay Nothing and False.
-                    mPassbackToken = mAccessToken
-                    mPassbackSecret = mAccessSecret
+                    mPassbackToken = OA.Token
+                    mPassbackSecret = OA.TokenSecret
                     mGotAuth = True
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Me.Close()
